@@ -6,6 +6,7 @@ Partial Class Control
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
+            appEvents = Nothing
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If

@@ -69,7 +69,7 @@ Partial Public Class Control
 
     Private Sub appEvents_OnNewEditObject(ByVal EditObject As Object, ByVal BeforeOrAfter As Inventor.EventTimingEnum, ByVal Context As Inventor.NameValueMap, ByRef HandlingCode As Inventor.HandlingCodeEnum) Handles appEvents.OnNewEditObject
 
-        If m_inventorApp.ActiveEditDocument.DocumentType = DocumentTypeEnum.kPartDocumentObject Then
+        If m_inventorApp.ActiveEditDocument IsNot Nothing AndAlso m_inventorApp.ActiveEditDocument.DocumentType = DocumentTypeEnum.kPartDocumentObject Then
             ' Only a switch to a different part refreshes the labels. Returning to the same part
             ' leaves them as they are.
             If m_inventorApp.ActiveEditDocument IsNot m_currentDoc Then

@@ -71,6 +71,12 @@ Public Class ControlTests
         app.ActiveEditDocument = New _Document With {.DocumentType = DocumentTypeEnum.kAssemblyDocumentObject}
         app.ApplicationEvents.RaiseNewEditObject(app.ActiveEditDocument)
         AssertLabels(ctl, "Features: ", "Volume: ", Drawing.Color.Gray)
+
+        app.ActiveEditDocument = second
+        app.ApplicationEvents.RaiseNewEditObject(second)
+        app.ActiveEditDocument = Nothing
+        app.ApplicationEvents.RaiseNewEditObject(Nothing)
+        AssertLabels(ctl, "Features: ", "Volume: ", Drawing.Color.Gray)
     End Sub
 
     <Fact>
